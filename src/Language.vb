@@ -95,9 +95,9 @@ Public Class Language
             If langfiles.Count > 0 Then
                 Dim langvoid As Object = 0
                 For j As Integer = 0 To langfiles.Count - 1
-                    ' Keeps only the part after the last backslash, e.g. "...\lang\English.ini"
-                    ' gives "English.ini".
-                    langnam = Mid(langfiles(j), InStrRev(langfiles(j), "\") + 1).ToString
+                    ' Keeps only the part after the last directory separator, e.g.
+                    ' "...\lang\English.ini" gives "English.ini".
+                    langnam = Mid(langfiles(j), InStrRev(langfiles(j), Path.DirectorySeparatorChar) + 1).ToString
                     Dim lfile As New IniFile(Software.langdir + "\" + langnam)
                     ' This shared field is overwritten for every scanned file. After loading it
                     ' holds the last file's name until a selection sets it again.

@@ -287,7 +287,7 @@ Public Class Software
                 If myFiles.Count > 0 Then
 
                     For j = 0 To myFiles.Count - 1
-                        sc = Mid(myFiles(j), InStrRev(myFiles(j), "\") + 1).ToString
+                        sc = Mid(myFiles(j), InStrRev(myFiles(j), Path.DirectorySeparatorChar) + 1).ToString
                         lb_profiles.Items.Add(sc.Substring(0, sc.Length - 4))
                     Next j
                 End If
@@ -494,7 +494,7 @@ Public Class Software
                 Else
                     Application.DoEvents()
                     DirEx = FileList2.Rows.Item(i).Cells(0).Value.ToString
-                    TagName = Mid(DirEx, InStrRev(DirEx, "\") + 1).ToString
+                    TagName = Mid(DirEx, InStrRev(DirEx, Path.DirectorySeparatorChar) + 1).ToString
                     Dim Arr1() As String = TagName.Split(".")
                     Dim TagName2 As String = ""
                     For i2 As Int32 = 0 To Arr1.Length - 2
@@ -597,7 +597,7 @@ Public Class Software
                                 If Len(Track) = 0 Then
                                     Track = "-1"
                                 Else
-                                    Track = Format(Track, "00")
+                                    Track = Format(CInt(Track), "00")
                                 End If
                                 album = New WMAID3Tag(DirEx).album
                             End If
@@ -1049,7 +1049,7 @@ Public Class Software
     End Sub
     Private Sub FileList2_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FileList2.SelectionChanged
         Dim fname As String
-        If FileList2.SelectedRows.Count > 0 Then
+        If FileList2.SelectedRows.Count > 0 AndAlso FileList2.SelectedRows.Item(0).Cells(0).Value IsNot Nothing Then
             If FileList2.Rows.Count > 0 And Doselect = 1 Then
                 fname = FileList2.SelectedRows.Item(0).Cells(0).Value.ToString
                 If FileLen(fname) > 0 Then
@@ -1058,7 +1058,7 @@ Public Class Software
 
                     Dim Datei As String
                     Dim Parts() As String
-                    Datei = Mid(fname, InStrRev(fname, "\") + 1).ToString
+                    Datei = Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar) + 1).ToString
                     Parts = Datei.Split(".")
                     Dim Tmp As String = ""
                     For i As Int32 = 0 To Parts.Length - 2

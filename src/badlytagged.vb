@@ -89,7 +89,7 @@ Public Class badlytagged
     End Sub
 
     Private Sub fl_untagged_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fl_untagged.SelectionChanged
-        If fl_untagged.SelectedRows.Count > 0 Then
+        If fl_untagged.SelectedRows.Count > 0 AndAlso fl_untagged.SelectedRows(0).Cells(0).Value IsNot Nothing Then
             dg_append.Rows.Clear()
             Dim fname = fl_untagged.SelectedRows(0).Cells(0).Value.ToString
             lab_fname.Text = Language.lang_filename.ToString + " " + fname
