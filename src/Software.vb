@@ -1054,6 +1054,7 @@ Public Class Software
                 fname = FileList2.SelectedRows.Item(0).Cells(0).Value.ToString
                 If FileLen(fname) > 0 Then
                     ReadTrack(fname)
+                    If ColumnExists(FileList2, fname) = False Then Exit Sub
 
 
                     Dim Datei As String

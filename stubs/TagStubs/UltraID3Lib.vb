@@ -11,8 +11,9 @@ Namespace HundredMilesSoftware.UltraID3Lib
         Public Sub Read(ByVal fileName As String)
             path = fileName
             Using file As TagLib.File = TagLib.File.Create(fileName, "taglib/mp3", TagLib.ReadStyle.None)
-                Dim v2 As TagLib.Tag = file.GetTag(TagLib.TagTypes.Id3v2)
-                Dim v1 As TagLib.Tag = file.GetTag(TagLib.TagTypes.Id3v1)
+                ' TagLib makes both tags for every mp3; only those on disk are read.
+                Dim v2 As TagLib.Tag = If(file.TagTypesOnDisk.HasFlag(TagLib.TagTypes.Id3v2), file.GetTag(TagLib.TagTypes.Id3v2), Nothing)
+                Dim v1 As TagLib.Tag = If(file.TagTypesOnDisk.HasFlag(TagLib.TagTypes.Id3v1), file.GetTag(TagLib.TagTypes.Id3v1), Nothing)
                 ID3v23Tag.Load(v2)
                 ID3v1Tag.Load(v1)
                 ID3v23Tag.Genre = If(v2 Is Nothing, "", If(v2.FirstGenre, ""))
@@ -34,6 +35,8 @@ Namespace HundredMilesSoftware.UltraID3Lib
                     ID3v1Tag.Store(v1)
                     v1.Genres = If(ID3v1Tag.GenreName = "", New String() {}, New String() {ID3v1Tag.GenreName})
                 End If
+                ' A tag that is neither on disk nor flagged is not written.
+                file.RemoveTags(Not file.TagTypesOnDisk And Not If(ID3v23Tag.WriteFlag, TagLib.TagTypes.Id3v2, 0) And Not If(ID3v1Tag.WriteFlag, TagLib.TagTypes.Id3v1, 0))
                 file.Save()
             End Using
         End Sub
