@@ -92,6 +92,20 @@ Public Module Ui
         Return text
     End Function
 
+    ''' <summary>Answers the open file or folder dialog with the paths, as a user typing them and pressing OK would.</summary>
+    Public Sub Pick(ByVal dialog As CommonDialog, ByVal ParamArray paths() As String)
+        Dim form As Form = WaitFor(Function(shown) shown.GetType().Name = "DialogForm")
+        Run(Sub()
+                If TypeOf dialog Is FolderBrowserDialog Then
+                    CType(dialog, FolderBrowserDialog).SelectedPath = paths(0)
+                Else
+                    Dim nameBox As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog)
+                    nameBox.Text = String.Join(" ", paths.Select(Function(p) """" & p & """"))
+                End If
+                form.Controls.OfType(Of Button).First(Function(b) b.Text = "OK" Or b.Text = "Open").PerformClick()
+            End Sub)
+    End Sub
+
     ''' <summary>A fresh folder holding copies of the named samples from tests/data.</summary>
     Public Function Samples(ByVal ParamArray names() As String) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "mp3fsm-" & Guid.NewGuid().ToString("N"))

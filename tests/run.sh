@@ -4,7 +4,7 @@
 # folder (lang/, profiles/, settings.conf) as it does when started by itself.
 set -e
 cd "$(dirname "$0")"
-dotnet build -nologo -v q -clp:ErrorsOnly
+dotnet build -nologo -v q "-clp:ErrorsOnly;NoSummary"
 out=bin/Debug/net48
 cp "$(dirname "$(find "${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3" -name xunit.console.exe -path '*net48*' | head -1)")"/* $out/
 export MONO_IOMAP=all
