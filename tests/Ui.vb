@@ -8,6 +8,7 @@ Imports System.Threading.Tasks
 ''' </summary>
 Public Module Ui
     Private marshal As Control
+    Private program As Thread
     Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
 
     ''' <summary>The program's default form instances; use them only inside Run or Begin.</summary>
@@ -19,17 +20,26 @@ Public Module Ui
 
     Public Sub StartProgram()
         Dim ready As New ManualResetEventSlim
-        Dim program As New Thread(Sub()
+        program = New Thread(Sub()
                                       marshal = New Control
                                       marshal.CreateControl()
                                       Dim handle As IntPtr = marshal.Handle
                                       ready.Set()
                                       GetType(Software).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
+                                      marshal.Dispose()
                                   End Sub)
         program.SetApartmentState(ApartmentState.STA)
         program.IsBackground = True
         program.Start()
         ready.Wait()
+    End Sub
+
+    ''' <summary>Closes the main window, which ends the program, and lets its windows be finalized while the display is still there.</summary>
+    Public Sub StopProgram()
+        Run(Sub() Forms.Software.Close())
+        program.Join(TimeSpan.FromSeconds(30))
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 
     ''' <summary>Starts an action on the program's thread and returns at once.</summary>
@@ -129,6 +139,7 @@ End Class
 
 ''' <summary>Starts the program once for all tests, as on a first start, and notes what it showed.</summary>
 Public Class ProgramFixture
+    Implements IDisposable
     Public ReadOnly SplashShown, LanguageAsked As Boolean
 
     Public Sub New()
@@ -143,5 +154,9 @@ Public Class ProgramFixture
         Do Until Run(Function() Forms.Software.lb_profiles.Items.Contains("standard"))
             Threading.Thread.Sleep(50)
         Loop
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StopProgram()
     End Sub
 End Class
