@@ -143,6 +143,8 @@ Public Class ProgramFixture
     Public ReadOnly SplashShown, LanguageAsked As Boolean
 
     Public Sub New()
+        ' Started from its own folder, as the README starts it: some of its paths are relative.
+        Environment.CurrentDirectory = Folder
         File.Delete(Path.Combine(Folder, "settings.conf"))
         ' No update server: the silent update check at start-up finds no connection.
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
