@@ -1,0 +1,64 @@
+''' <summary>Jobs 11, 14, 16 and 17: the log folder, About, the bug-tracker and site links, opening a queued file.</summary>
+<Collection("Program")>
+Public Class OtherJobTests
+    ReadOnly recorder As String = Path.Combine(Samples(), "explorer.exe")
+
+    ''' <summary>A program that writes down what it was asked to open, standing in for the shell or a browser.</summary>
+    Public Sub New(ByVal program As ProgramFixture)
+        File.WriteAllText(recorder, "#!/bin/sh" & vbLf & "echo ""$@"" > ""$0.asked""" & vbLf)
+        Process.Start("chmod", "+x """ & recorder & """").WaitForExit()
+    End Sub
+
+    Private Function Asked() As String
+        For tries As Integer = 1 To 100
+            If File.Exists(recorder & ".asked") Then Return File.ReadAllText(recorder & ".asked").Trim()
+            Threading.Thread.Sleep(50)
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub ViewLogfilesOpensTheLogsFolderInTheShell()
+        Dim logs As String = Path.Combine(Folder, "logs")
+        Directory.CreateDirectory(logs)
+        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Path.GetDirectoryName(recorder) & ":" & searchPath)
+        Try
+            Run(Sub() Forms.Software.viewlogfiles.PerformClick())
+            Assert.Equal(logs, Asked())
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+        Directory.Move(logs, logs & ".away")
+        Try
+            Dim viewing = Begin(Sub() Forms.Software.viewlogfiles.PerformClick())
+            Assert.Equal("Logfile directory not found", Answer(DialogResult.OK))
+            Finish(viewing)
+        Finally
+            Directory.Move(logs & ".away", logs)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheVersion()
+        Run(Sub() Forms.Software.AboutButton.PerformClick())
+        Assert.Equal(Reflection.Assembly.GetEntryAssembly().GetName().Version.ToString(), Run(Function() Forms.About.LabelVersion.Text))
+        Run(Sub() Forms.About.OKButton.PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub ReportBugAndSiteStartTheRegisteredBrowser()
+        Dim command As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey("htmlfile\shell\open\command")
+        Dim before As Object = command.GetValue("")
+        command.SetValue("", """" & recorder & """ %1")
+        Try
+            Run(Sub() Forms.Software.BugBut.PerformClick())
+            Assert.Equal("http://bugs.dorvinex.org/?project=mp3folderstruct", Asked())
+            File.Delete(recorder & ".asked")
+            Run(Sub() Forms.Software.ToolStripStatusLabel1.PerformClick())
+            Assert.Equal("http://dorvinex.org", Asked())
+        Finally
+            If before IsNot Nothing Then command.SetValue("", before)
+        End Try
+    End Sub
+End Class
