@@ -39,6 +39,15 @@ Public Class OtherJobTests
         End Try
     End Sub
 
+    ''' <summary>Mono 6.8 hands a document to no program, so its refusal shows that the shell was asked.</summary>
+    <Fact>
+    Public Sub DoubleClickAsksTheShellToOpenTheQueuedFile()
+        TagTests.Shown(Path.Combine(Samples("zeta.mp3"), "zeta.mp3"))
+        Dim thrown As Exception = Assert.ThrowsAny(Of Exception)(Sub() Run(Sub() Raise(Forms.Software.FileList2, "OnMouseDoubleClick", New MouseEventArgs(MouseButtons.Left, 2, 5, 5, 0))))
+        Assert.IsType(Of ComponentModel.Win32Exception)(thrown.GetBaseException())
+        Assert.Contains("Software.FileList2_MouseDoubleClick", thrown.GetBaseException().StackTrace)
+    End Sub
+
     <Fact>
     Public Sub AboutShowsTheVersion()
         Run(Sub() Forms.Software.AboutButton.PerformClick())
