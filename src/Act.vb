@@ -182,6 +182,7 @@ Public Class Act
             Dim stream As New StreamReader(response.GetResponseStream, System.Text.Encoding.Default)
             If response.StatusCode = System.Net.HttpStatusCode.OK Then
                 Dim str As Object = stream.ReadLine
+                response.Close()
                 MessageBox.Show(str)
                 If str = "goodtogo" Then
                     Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\dorvinex.org\mp3fsm", "Name", txtname.Text.ToString)

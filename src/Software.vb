@@ -1179,6 +1179,7 @@ Public Class Software
                     Dim ver, link As Object
                     ver = sr.ReadLine
                     link = sr.ReadLine
+                    response.Close()
                     Dim res As Integer
                     If ver = My.Application.Info.Version.ToString Then
                         res = 0

@@ -33,7 +33,10 @@ Public Class WebTests
     Public Sub UpdateCheckOffersANewerVersionAndTellsOfWrongDataOrNoConnection()
         ' The running version is the entry assembly's, here the test runner's 2.9.3.0.
         Serve("9.1")
-        Assert.Equal("A new version (9.1) is available, do you want to go to the download page?", CheckForUpdates())
+        ' Asked again and again, as the start-up check and the button do.
+        For check As Integer = 1 To 3
+            Assert.Equal("A new version (9.1) is available, do you want to go to the download page?", CheckForUpdates())
+        Next
         server.Stop()
         Serve("garbage")
         Assert.Equal(Language.lang_IncorrectUpdateInformationOnDorvinexOrg, CheckForUpdates())
@@ -62,10 +65,12 @@ Public Class WebTests
                 act.txtname.Text = "Some One"
                 act.txtemail.Text = "some@one.example"
             End Sub)
-        Dim activating = Begin(Sub() act.but_activate.PerformClick())
-        Assert.Equal("refused", Answer(DialogResult.OK))
-        Assert.Equal("Incorrect information!", Answer(DialogResult.OK))
-        Finish(activating)
+        For attempt As Integer = 1 To 3
+            Dim activating = Begin(Sub() act.but_activate.PerformClick())
+            Assert.Equal("refused", Answer(DialogResult.OK))
+            Assert.Equal("Incorrect information!", Answer(DialogResult.OK))
+            Finish(activating)
+        Next
 
         Close(act, DialogResult.Cancel)
         ' checkreg asks again until the program is activated or ends; a dialog that is already shown
