@@ -10,6 +10,11 @@ server=$!
 trap 'kill $server' EXIT
 explorer="$top/stubs/Explorer/bin/Debug/net48"
 mono "$explorer/explorer.exe" --register
-export PATH="$explorer:$PATH" http_proxy="http://127.0.0.1:$port" MONO_IOMAP=all
+# Mono starts a managed exe found on PATH by its bare name, which it then can't open: the
+# explorer.exe on PATH is a script that hands on to the stand-in by its full path.
+mkdir -p "$explorer/path"
+printf '#!/bin/sh\nexec mono "%s/explorer.exe" "$@"\n' "$explorer" > "$explorer/path/explorer.exe"
+chmod +x "$explorer/path/explorer.exe"
+export PATH="$explorer/path:$PATH" http_proxy="http://127.0.0.1:$port" MONO_IOMAP=all
 cd "$top/src/bin/Debug/net48"
 if [ -n "${DISPLAY:-}" ]; then mono Mp3FSM.exe; else xvfb-run -a mono Mp3FSM.exe; fi
