@@ -21,13 +21,13 @@ Public Module Ui
     Public Sub StartProgram()
         Dim ready As New ManualResetEventSlim
         program = New Thread(Sub()
-                                      marshal = New Control
-                                      marshal.CreateControl()
-                                      Dim handle As IntPtr = marshal.Handle
-                                      ready.Set()
-                                      GetType(Software).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
-                                      marshal.Dispose()
-                                  End Sub)
+                                 marshal = New Control
+                                 marshal.CreateControl()
+                                 Dim handle As IntPtr = marshal.Handle
+                                 ready.Set()
+                                 GetType(Software).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}})
+                                 marshal.Dispose()
+                             End Sub)
         program.SetApartmentState(ApartmentState.STA)
         program.IsBackground = True
         program.Start()
