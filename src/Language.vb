@@ -135,9 +135,10 @@ Public Class Language
             Dim lfile As New IniFile(Software.langdir + "\" + langfile(lang_list.SelectedIndex).ToString + ".ini")
             txt_langnam.Text = lfile.GetString("General", "Name", "{General:Name}")
             ' The flag comes from an embedded resource named "Mp3_F_S_M." plus the language file's
-            ' base name plus ".png", so "English.ini" needs "Mp3_F_S_M.English.png". If no such
-            ' resource exists, the stream is Nothing and Image.FromStream throws.
-            pic_langflag.Image() = Image.FromStream(Me.GetType().Assembly.GetManifestResourceStream("Mp3_F_S_M." + langfile(lang_list.SelectedIndex).ToString + ".png"))
+            ' base name plus ".png", so "English.ini" needs "Mp3_F_S_M.English.png". A language
+            ' without such a resource shows no flag.
+            Dim flag As IO.Stream = Me.GetType().Assembly.GetManifestResourceStream("Mp3_F_S_M." + langfile(lang_list.SelectedIndex).ToString + ".png")
+            pic_langflag.Image() = If(flag Is Nothing, Nothing, Image.FromStream(flag))
             lab_rev.Text = lfile.GetString("General", "Creator", "{General:Creator}")
             ' Every default has the form "{Section:Key}", so a key missing from the file shows up
             ' visibly in the interface instead of as blank text.

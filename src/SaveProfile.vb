@@ -38,7 +38,7 @@ Public Class SaveProfile
             but_saveprofile.Text = "Save"
         Else
             but_saveprofile.Enabled = True
-            If Software.FileExists("profiles/" + tb_saveprofile.Text + ".fsm") = True Then
+            If Software.FileExists(System.AppDomain.CurrentDomain.BaseDirectory + "profiles/" + tb_saveprofile.Text + ".fsm") = True Then
                 but_saveprofile.Text = "Overwrite"
             Else
                 but_saveprofile.Text = "Save"

@@ -70,7 +70,7 @@ Public Class Software
             End If
         End If
     End Sub
-    Private Sub ReadWMA(ByVal trackFileName As String)
+    Private Function ReadWMA(ByVal trackFileName As String) As Boolean
         Dim mytags
         Try
             mytags = New WMAID3Tag(trackFileName)
@@ -96,14 +96,24 @@ Public Class Software
             End If
         Catch ex As Exception
             If AskYesOrNo(trackFileName & " " + Language.lang_IsNotAValidTaggedDeleteFromQueue, "Error", True) = True Then
-                FileList2.Rows.Remove(FileList2.SelectedRows.Item(0))
+                ' The file leaves the queue, or stays out of it when it is being added.
+                For Each row As DataGridViewRow In FileList2.Rows
+                    If row.Cells(0).Value = trackFileName Then FileList2.Rows.Remove(row) : Exit For
+                Next
+                Return False
             End If
         End Try
-    End Sub
+        Return True
+    End Function
     Public Sub ReadMP3(ByVal trackFileName As String)
         Try
             If FileLen(trackFileName) > 0 Then
-                m_UltraID3.Read(trackFileName)
+                Try
+                    m_UltraID3.Read(trackFileName)
+                Catch ex As Exception
+                    ' An unreadable file reads as untagged, not with the tags of the file before it.
+                    m_UltraID3 = New HundredMilesSoftware.UltraID3Lib.UltraID3
+                End Try
                 With m_UltraID3.ID3v23Tag
                     Artisttxt.Text = .Artist
                     Titletxt.Text = .Title
@@ -154,7 +164,7 @@ Public Class Software
         Catch ex As Exception
         End Try
     End Sub
-    Public Sub ReadOgg(ByVal trackFileName As String)
+    Public Function ReadOgg(ByVal trackFileName As String) As Boolean
         Dim mytags
         Try
             mytags = New Luminescence.Xiph.OggTagger(trackFileName)
@@ -176,11 +186,16 @@ Public Class Software
             End If
         Catch ex As Exception
             If AskYesOrNo(Language.lang_Error & " (" + ex.Message + ")", "Error", True) = True Then
-                FileList2.Rows.Remove(FileList2.SelectedRows.Item(0))
+                ' The file leaves the queue, or stays out of it when it is being added.
+                For Each row As DataGridViewRow In FileList2.Rows
+                    If row.Cells(0).Value = trackFileName Then FileList2.Rows.Remove(row) : Exit For
+                Next
+                Return False
             End If
         End Try
-    End Sub
-    Public Sub ReadFlac(ByVal trackFileName As String)
+        Return True
+    End Function
+    Public Function ReadFlac(ByVal trackFileName As String) As Boolean
         Dim mytags
         Try
             mytags = New Luminescence.Xiph.FlacTagger(trackFileName)
@@ -202,10 +217,15 @@ Public Class Software
             End If
         Catch ex As Exception
             If AskYesOrNo(Language.lang_Error & " (" + ex.Message + ")", "Error", True) = True Then
-                FileList2.Rows.Remove(FileList2.SelectedRows.Item(0))
+                ' The file leaves the queue, or stays out of it when it is being added.
+                For Each row As DataGridViewRow In FileList2.Rows
+                    If row.Cells(0).Value = trackFileName Then FileList2.Rows.Remove(row) : Exit For
+                Next
+                Return False
             End If
         End Try
-    End Sub
+        Return True
+    End Function
     Public Function FileExists(ByVal FileFullPath As String) As Boolean
         Dim _fi As New System.IO.FileInfo(FileFullPath)
         FileExists = _fi.Exists
@@ -351,16 +371,13 @@ Public Class Software
             End If
         Else
             If s = "wma" Then
-                ReadWMA(fname)
-                FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
+                If ReadWMA(fname) Then FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
             Else
                 If s = "flac" Then
-                    ReadFlac(fname)
-                    FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
+                    If ReadFlac(fname) Then FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
                 Else
                     If s = "ogg" Then
-                        ReadOgg(fname)
-                        FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
+                        If ReadOgg(fname) Then FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
                     End If
                 End If
             End If
@@ -389,7 +406,8 @@ Public Class Software
                     Next
                 End If
             End If
-            If myFiles.Count > 0 Then
+            ' The maximum counts the wma files only when they were added.
+            If myFiles.Count > 0 Or ProgressBar.Maximum > myFiles.Count Then
                 ProgressBar.Visible = True
                 ProgressBar.Enabled = True
                 For i = 0 To myFiles.Count - 1
@@ -525,7 +543,7 @@ Public Class Software
 
                             Me.Update()
                             If Len(m_UltraID3.ID3v23Tag.TrackNum) = 0 Then
-                                If Len(m_UltraID3.ID3v1Tag.Album) = 0 Then
+                                If Len(m_UltraID3.ID3v1Tag.TrackNum) = 0 Then
                                     Track = "-1"
                                 Else
                                     Track = Format(m_UltraID3.ID3v1Tag.TrackNum, "00")
@@ -600,6 +618,17 @@ Public Class Software
                                     Track = Format(CInt(Track), "00")
                                 End If
                                 album = New WMAID3Tag(DirEx).album
+                            Else
+                                ' ogg and flac are named from the tags their reader shows.
+                                ReadTrack(DirEx)
+                                TagArtist = Artisttxt.Text
+                                Artist = firstlettertxt.Text
+                                Title = Titletxt.Text
+                                album = Albumtxt.Text
+                                Genre = genretxt.Text
+                                Year = yeartxt.Text
+                                Track = tracknrtxt.Text
+                                If Track <> "-1" Then Track = Format(Val(Track), "00")
                             End If
                         End If
                         Application.DoEvents()
@@ -642,7 +671,11 @@ Public Class Software
                         ProgressBar.Value += 1
                         Dim insideOutput As Boolean = IsInsideFolder(OutputDir, OutputDir & "\" & DirEx & "\" & filename)
                         If insideOutput AndAlso FolderExists(OutputDir & "\" & DirEx) = False Then
-                            MkDir(OutputDir & "\" & DirEx)
+                            ' A folder that cannot be made is reported below.
+                            Try
+                                MkDir(OutputDir & "\" & DirEx)
+                            Catch ex As Exception
+                            End Try
                         End If
                         ProgressBar.Value += 1
                         If Not insideOutput Then
@@ -663,7 +696,10 @@ Public Class Software
                             CurAction.Update()
                             Me.Update()
                             If FileExists(OutputDir & "\" & DirEx & "\" & filename) = False Then
-                                FileCopy(SourcePath, OutputDir & "\" & DirEx & "\" & filename)
+                                Try
+                                    FileCopy(SourcePath, OutputDir & "\" & DirEx & "\" & filename)
+                                Catch ex As Exception
+                                End Try
                                 If FileExists(OutputDir & "\" & DirEx & "\" & filename) = True Then
                                     If chksucces.Checked = True And log = 1 Then
                                         oWrite.WriteLine(CurDate & " (" & DirEx & ")  File Copied Successfully (" & TagName & ")!")
@@ -1122,7 +1158,7 @@ Public Class Software
         Dim dt() As String = list.Split(New Char() {"-"c})
         If IsNumeric(dt(0).ToString) Then
             If dt(0).ToString > My.Application.Info.Version.ToString Then
-                If AskYesOrNo(Language.lang_ANewVersionVERIsAvailableDoYouWantToGoToTheDownloadPage.ToString.Replace("{VER}", dt(0).ToString), "Newer version Available", True) = True Then System.Diagnostics.Process.Start(dt(1).ToString)
+                If AskYesOrNo(Language.lang_ANewVersionVERIsAvailableDoYouWantToGoToTheDownloadPage.ToString.Replace("{VER}", dt(0).ToString), "Newer version Available", True) = True Then launchBrowser(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("htmlfile\shell\open\command", False).GetValue(Nothing).ToString.Split(New Char() {""""c})(1), dt(1).ToString)
             ElseIf dt(0).ToString = My.Application.Info.Version.ToString Then
                 If messages = True Then MessageBox.Show(Language.lang_YouHaveTheMostRecentVersionOfMP3FolderStructureMaker.ToString)
             Else
@@ -1253,7 +1289,7 @@ Public Class Software
     End Sub
     Private Sub but_delprofile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_delprofile.Click
         If AskYesOrNo("Are you sure you want to Delete Profile: '" & lb_profiles.SelectedItem.ToString & "'", "Are you sure?", False) = True Then
-            My.Computer.FileSystem.DeleteFile("profiles/" & lb_profiles.SelectedItem.ToString & ".fsm")
+            My.Computer.FileSystem.DeleteFile(System.AppDomain.CurrentDomain.BaseDirectory & "profiles/" & lb_profiles.SelectedItem.ToString & ".fsm")
             RefreshProfiles()
         End If
     End Sub

@@ -24,10 +24,9 @@ Public Class badlytagged
         If lb_fileswithout.SelectedIndex = 0 Then
             fl_untagged.Rows.Clear()
         Else
-            ' Any exception ends the whole scan without a message. The rows added before the
-            ' failing file stay in the grid.
-            Try
-                For j = 0 To (Software.FileList2.Rows.Count()) - 1
+            ' A file whose tags raise an exception is left out, and the scan goes on with the next.
+            For j = 0 To (Software.FileList2.Rows.Count()) - 1
+                Try
                     Dim ext
                     Dim fname = Software.FileList2.Rows(j).Cells(0).Value.ToString
                     ext = fname
@@ -81,10 +80,9 @@ Public Class badlytagged
                             fl_untagged.Rows.Add(fname, id3_artist, id3_title, id3_album, fname)
                         End If
                     End If
-                Next
-            Catch ex As Exception
-
-            End Try
+                Catch ex As Exception
+                End Try
+            Next
         End If
     End Sub
 

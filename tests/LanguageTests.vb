@@ -20,6 +20,9 @@ Public Class LanguageTests
             Run(Sub() Forms.Software.ButChooseDir.Text = "")
             Dim picking = Begin(Sub() Forms.Software.LangBut.PerformClick())
             Dim chooser As Language = WaitFor(Of Language)()
+            ' A language with no flag of its own is shown without one.
+            Run(Sub() chooser.lang_list.SelectedIndex = names.IndexOf("Newer"))
+            Assert.Equal({"Newer", "False"}, Run(Function() {chooser.txt_langnam.Text, CStr(chooser.pic_langflag.Image IsNot Nothing)}))
             Run(Sub() chooser.lang_list.SelectedIndex = names.IndexOf("English"))
             Assert.Equal({"English", "dorvinex.org", "True"}, Run(Function() {chooser.txt_langnam.Text, chooser.lab_rev.Text, CStr(chooser.pic_langflag.Image IsNot Nothing)}))
             Assert.Equal({"Add Directory", "Save Profile", "List Untagged Files"},

@@ -39,16 +39,16 @@ Public Class OrganiseTests
 
     <Fact>
     Public Sub FilesLandInFoldersAndNamesFromTheirTags()
-        Dim dir As String = Samples("bluelake.mp3", "oldtimer.mp3", "untagged.mp3", "harbor.wma")
-        Dim result As String() = Organise(dir, "bluelake.mp3", "oldtimer.mp3", "untagged.mp3", "harbor.wma")
+        Dim dir As String = Samples("bluelake.mp3", "oldtimer.mp3", "untagged.mp3", "harbor.wma", "echo.ogg", "fern.flac")
+        Dim result As String() = Organise(dir, "bluelake.mp3", "oldtimer.mp3", "untagged.mp3", "harbor.wma", "echo.ogg", "fern.flac")
         Assert.Equal(Language.lang_OperationDone & " 0 " & Language.lang_ErrorsOccurred, result(0))
-        Assert.Equal({"B/Blue Lake/First Light/03 - Morning Song.mp3", "C/Cold Harbor/Sea/02 - Tide.wma",
+        Assert.Equal({"B/Blue Lake/First Light/03 - Morning Song.mp3", "C/Cold Harbor/Sea/02 - Tide.wma", "E/Echo Vale/Caves/04 - Hollow.ogg", "F/Fern Hill/Woods/05 - Green.flac",
                       "O/Old Timer/Attic/09 - Vinyl.mp3", "Rest/Unknown Artist/Unknown Album/-1 - Unknown Title.mp3"},
                      Directory.GetFiles(output, "*", SearchOption.AllDirectories).Select(Function(f) f.Substring(output.Length + 1)).OrderBy(Function(f) f))
         Assert.Contains("Outputdir: " & output, result(1))
-        Assert.Contains("Total Files: 4", result(1))
+        Assert.Contains("Total Files: 6", result(1))
         Assert.Contains("File Copied Successfully (harbor.wma)!", result(1))
-        Assert.Contains("Operation Done! (Copied 4/4)", result(1))
+        Assert.Contains("Operation Done! (Copied 6/6)", result(1))
         Assert.True(File.Exists(Path.Combine(dir, "bluelake.mp3")))
     End Sub
 
@@ -82,6 +82,18 @@ Public Class OrganiseTests
         result = Organise(dir, "bluelake.mp3")
         Assert.Contains("Error: Target path lies outside the output directory (bluelake.mp3)!", result(1))
         Assert.False(Directory.Exists(Path.Combine(Path.GetDirectoryName(output), "elsewhere")))
+    End Sub
+
+    <Fact>
+    Public Sub AFolderThatCannotBeMadeIsToldAndEndsTheRun()
+        File.WriteAllText(Path.Combine(output, "Z"), "a file where the folder belongs")
+        Run(Sub() Forms.Software.AddFileToListbox(Path.Combine(Samples("zeta.mp3"), "zeta.mp3")))
+        Dim starting = Begin(Sub() Forms.Software.StartBut.PerformClick())
+        Assert.Equal(Language.lang_CannotCreateDirectoryWriteProtection, Answer(DialogResult.OK))
+        Assert.Equal("Operation Canceled! (0 Errors Occurred!) (Copied 0/1)", Answer(DialogResult.OK))
+        Answer(DialogResult.No)
+        Finish(starting)
+        Assert.True(Run(Function() Forms.Software.StartBut.Enabled))
     End Sub
 
     <Fact>

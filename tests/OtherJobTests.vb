@@ -66,6 +66,15 @@ Public Class OtherJobTests
             File.Delete(recorder & ".asked")
             Run(Sub() Forms.Software.ToolStripStatusLabel1.PerformClick())
             Assert.Equal("http://dorvinex.org", Asked())
+            ' The download page of a newer version opens in the same browser.
+            File.Delete(recorder & ".asked")
+            Dim server As Net.HttpListener = WebTests.Serve("9.1")
+            Dim checking = Begin(Sub() Forms.Software.UpdateBut.PerformClick())
+            Answer(DialogResult.Yes)
+            Finish(checking)
+            server.Stop()
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
+            Assert.Equal("http://dorvinex.org/download", Asked())
         Finally
             If before IsNot Nothing Then command.SetValue("", before)
         End Try

@@ -37,10 +37,23 @@ Public Class TagTests
     End Sub
 
     <Fact>
+    Public Sub UnreadableMp3ShowsAsUntaggedAndNotAsTheFileBefore()
+        Shown(Path.Combine(Samples("zeta.mp3"), "zeta.mp3"))
+        Assert.Equal("|Unknown|Unknown||-1|-1|Rest|broken|.mp3|Rest\Unknown Artist\Unknown Album\-1 - Unknown Title.mp3", Shown(Path.Combine(Samples("broken.mp3"), "broken.mp3")))
+    End Sub
+
+    <Fact>
     Public Sub UnreadableFileOffersToLeaveTheQueue()
         Dim file As String = Path.Combine(Samples("broken.wma"), "broken.wma")
-        Run(Sub() Forms.Software.FileList2.Rows.Clear())
+        ' Left out while it is being added, the file takes no other row with it.
+        Shown(Path.Combine(Samples("zeta.mp3"), "zeta.mp3"))
         Dim adding = Begin(Sub() Forms.Software.AddFileToListbox(file))
+        Answer(DialogResult.Yes)
+        Finish(adding)
+        Assert.Equal({"zeta.mp3"}, Run(Function() Forms.Software.FileList2.Rows.Cast(Of DataGridViewRow).Select(Function(r) Path.GetFileName(CStr(r.Cells(0).Value))).ToArray()))
+
+        Run(Sub() Forms.Software.FileList2.Rows.Clear())
+        adding = Begin(Sub() Forms.Software.AddFileToListbox(file))
         Answer(DialogResult.No)
         Finish(adding)
         Dim selecting = Begin(Sub()

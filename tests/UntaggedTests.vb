@@ -6,14 +6,15 @@ Public Class UntaggedTests
 
     <Fact>
     Public Sub FilterEditSaveAndRefreshTheQueue()
-        Dim dir As String = Samples("untagged.mp3", "bluelake.mp3", "zeta.mp3", "harbor.wma")
+        Dim dir As String = Samples("untagged.mp3", "broken.mp3", "bluelake.mp3", "zeta.mp3", "harbor.wma")
         Using wma As TagLib.File = TagLib.File.Create(Path.Combine(dir, "harbor.wma"))
             wma.Tag.Title = Nothing
             wma.Save()
         End Using
         Run(Sub()
                 Forms.Software.FileList2.Rows.Clear()
-                For Each name As String In {"untagged.mp3", "bluelake.mp3", "zeta.mp3", "harbor.wma"}
+                ' An unreadable file is passed over, and the files after it are still judged.
+                For Each name As String In {"untagged.mp3", "broken.mp3", "bluelake.mp3", "zeta.mp3", "harbor.wma"}
                     Forms.Software.AddFileToListbox(Path.Combine(dir, name))
                 Next
             End Sub)

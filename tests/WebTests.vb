@@ -8,14 +8,14 @@ Public Class WebTests
     End Sub
 
     ''' <summary>Starts the stand-in on a free port and sends the program's requests to it.</summary>
-    Private Sub Serve(ByVal version As String)
+    Friend Shared Function Serve(ByVal version As String) As Net.HttpListener
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()
         Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
         probe.Stop()
-        server = WebServer.Start(port, version, "http://dorvinex.org/download")
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & port)
-    End Sub
+        Return WebServer.Start(port, version, "http://dorvinex.org/download")
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         server.Stop()
@@ -32,13 +32,13 @@ Public Class WebTests
     <Fact>
     Public Sub UpdateCheckOffersANewerVersionAndTellsOfWrongDataOrNoConnection()
         ' The running version is the entry assembly's, here the test runner's 2.9.3.0.
-        Serve("9.1")
+        server = Serve("9.1")
         ' Asked again and again, as the start-up check and the button do.
         For check As Integer = 1 To 3
             Assert.Equal("A new version (9.1) is available, do you want to go to the download page?", CheckForUpdates())
         Next
         server.Stop()
-        Serve("garbage")
+        server = Serve("garbage")
         Assert.Equal(Language.lang_IncorrectUpdateInformationOnDorvinexOrg, CheckForUpdates())
         server.Stop()
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
@@ -48,7 +48,7 @@ Public Class WebTests
 
     <Fact>
     Public Sub WithoutAValidKeyActivationIsAskedAndRefused()
-        Serve("1.0")
+        server = Serve("1.0")
         Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\SOFTWARE\dorvinex.org\mp3fsm", "Name", "")
         Dim checking = Begin(Sub() Forms.Software.checkreg())
         Dim act As Act = WaitFor(Of Act)()
