@@ -387,6 +387,7 @@ Public Class Software
     Public Function Scan(ByVal scandir As String, Optional ByVal showmessifnofiles As Boolean = True)
         Dim myFiles, myFiles2 As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
         Dim i As Integer
+        Dim queued As Integer = FileList2.Rows.Count
         If scandir = "" Then
             Return 0
         Else
@@ -406,8 +407,7 @@ Public Class Software
                     Next
                 End If
             End If
-            ' The maximum counts the wma files only when they were added.
-            If myFiles.Count > 0 Or ProgressBar.Maximum > myFiles.Count Then
+            If myFiles.Count > 0 Or FileList2.Rows.Count > queued Then
                 ProgressBar.Visible = True
                 ProgressBar.Enabled = True
                 For i = 0 To myFiles.Count - 1
