@@ -593,43 +593,53 @@ Public Class Software
                                 Year = CStr(m_UltraID3.ID3v23Tag.Year)
                             End If
                         Else
-                            If filefname = "wma" Then
-                                Year = New WMAID3Tag(DirEx).year.ToString
-                                If Year = "" Then
-                                    Year = "-1"
-                                End If
-                                Genre = New WMAID3Tag(DirEx).genre
+                            Try
+                                If filefname = "wma" Then
+                                    Year = New WMAID3Tag(DirEx).year.ToString
+                                    If Year = "" Then
+                                        Year = "-1"
+                                    End If
+                                    Genre = New WMAID3Tag(DirEx).genre
 
-                                Title = New WMAID3Tag(DirEx).title
-                                If Title = "" Then
-                                    Title = "Unknown Title"
-                                End If
-                                TagArtist = New WMAID3Tag(DirEx).artist
-                                If TagArtist = "" Then
-                                    TagArtist = ""
-                                    Artist = "Rest"
+                                    Title = New WMAID3Tag(DirEx).title
+                                    If Title = "" Then
+                                        Title = "Unknown Title"
+                                    End If
+                                    TagArtist = New WMAID3Tag(DirEx).artist
+                                    If TagArtist = "" Then
+                                        TagArtist = ""
+                                        Artist = "Rest"
+                                    Else
+                                        Artist = TagArtist.Substring(0, 1)
+                                    End If
+                                    Track = CStr(New WMAID3Tag(DirEx).track)
+                                    If Len(Track) = 0 Then
+                                        Track = "-1"
+                                    Else
+                                        Track = Format(CInt(Track), "00")
+                                    End If
+                                    album = New WMAID3Tag(DirEx).album
                                 Else
-                                    Artist = TagArtist.Substring(0, 1)
+                                    ' ogg and flac are named from their Xiph comments, the year as their reader shows it.
+                                    Dim xiph As Object = If(filefname = "ogg", CObj(New Luminescence.Xiph.OggTagger(DirEx)), New Luminescence.Xiph.FlacTagger(DirEx))
+                                    TagArtist = xiph.artist
+                                    Artist = If(TagArtist = "", "Rest", TagArtist.Substring(0, 1))
+                                    Title = xiph.title
+                                    album = xiph.album
+                                    Genre = xiph.genre
+                                    Year = "Unknown"
+                                    Track = If(Len(xiph.tracknumber) > 0, Format(Val(xiph.tracknumber), "00"), "-1")
                                 End If
-                                Track = CStr(New WMAID3Tag(DirEx).track)
-                                If Len(Track) = 0 Then
-                                    Track = "-1"
-                                Else
-                                    Track = Format(CInt(Track), "00")
-                                End If
-                                album = New WMAID3Tag(DirEx).album
-                            Else
-                                ' ogg and flac are named from the tags their reader shows.
-                                ReadTrack(DirEx)
-                                TagArtist = Artisttxt.Text
-                                Artist = firstlettertxt.Text
-                                Title = Titletxt.Text
-                                album = Albumtxt.Text
-                                Genre = genretxt.Text
-                                Year = yeartxt.Text
-                                Track = tracknrtxt.Text
-                                If Track <> "-1" Then Track = Format(Val(Track), "00")
-                            End If
+                            Catch ex As Exception
+                                ' An unreadable file is named as an untagged one, not from the file before it.
+                                TagArtist = "Unknown Artist"
+                                Artist = "Rest"
+                                Title = "Unknown Title"
+                                album = "Unknown Album"
+                                Genre = "Unknown Genre"
+                                Year = "-1"
+                                Track = "-1"
+                            End Try
                         End If
                         Application.DoEvents()
                         album = CStr(replaceraretekens(album, True))

@@ -85,6 +85,16 @@ Public Class OrganiseTests
     End Sub
 
     <Fact>
+    Public Sub AnUnreadableFileKeptInTheQueueLandsAsUntagged()
+        Dim dir As String = Samples("broken.wma")
+        Dim adding = Begin(Sub() Forms.Software.AddFileToListbox(Path.Combine(dir, "broken.wma")))
+        Answer(DialogResult.No)
+        Finish(adding)
+        Organise(dir)
+        Assert.True(File.Exists(Path.Combine(output, "Rest", "Unknown Artist", "Unknown Album", "-1 - Unknown Title.wma")))
+    End Sub
+
+    <Fact>
     Public Sub AFolderThatCannotBeMadeIsToldAndEndsTheRun()
         File.WriteAllText(Path.Combine(output, "Z"), "a file where the folder belongs")
         Run(Sub() Forms.Software.AddFileToListbox(Path.Combine(Samples("zeta.mp3"), "zeta.mp3")))
