@@ -96,10 +96,7 @@ Public Class Software
             End If
         Catch ex As Exception
             If AskYesOrNo(trackFileName & " " + Language.lang_IsNotAValidTaggedDeleteFromQueue, "Error", True) = True Then
-                ' The file leaves the queue, or stays out of it when it is being added.
-                For Each row As DataGridViewRow In FileList2.Rows
-                    If row.Cells(0).Value = trackFileName Then FileList2.Rows.Remove(row) : Exit For
-                Next
+                RemoveFromQueue(trackFileName)
                 Return False
             End If
         End Try
@@ -186,10 +183,7 @@ Public Class Software
             End If
         Catch ex As Exception
             If AskYesOrNo(Language.lang_Error & " (" + ex.Message + ")", "Error", True) = True Then
-                ' The file leaves the queue, or stays out of it when it is being added.
-                For Each row As DataGridViewRow In FileList2.Rows
-                    If row.Cells(0).Value = trackFileName Then FileList2.Rows.Remove(row) : Exit For
-                Next
+                RemoveFromQueue(trackFileName)
                 Return False
             End If
         End Try
@@ -217,10 +211,7 @@ Public Class Software
             End If
         Catch ex As Exception
             If AskYesOrNo(Language.lang_Error & " (" + ex.Message + ")", "Error", True) = True Then
-                ' The file leaves the queue, or stays out of it when it is being added.
-                For Each row As DataGridViewRow In FileList2.Rows
-                    If row.Cells(0).Value = trackFileName Then FileList2.Rows.Remove(row) : Exit For
-                Next
+                RemoveFromQueue(trackFileName)
                 Return False
             End If
         End Try
@@ -361,6 +352,12 @@ Public Class Software
             Next
         End If
     End Function
+    ''' <summary>Takes the file's row out of the queue; a file that is still being added has none.</summary>
+    Private Sub RemoveFromQueue(ByVal fname As String)
+        For Each row As DataGridViewRow In FileList2.Rows
+            If row.Cells(0).Value = fname Then FileList2.Rows.Remove(row) : Exit For
+        Next
+    End Sub
     Public Function AddFileToListbox(ByVal fname As String)
         s = fname
         s = s.Substring(s.LastIndexOf("."c) + 1).ToLower
