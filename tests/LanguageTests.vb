@@ -1,4 +1,4 @@
-''' <summary>Job 2: choosing a language.</summary>
+''' <summary>Choosing a language.</summary>
 <Collection("Program")>
 Public Class LanguageTests
     Public Sub New(ByVal program As ProgramFixture)

@@ -1,4 +1,4 @@
-''' <summary>Job 10: Start copies each queued file to the folder and name its templates give.</summary>
+''' <summary>Start copies each queued file to the folder and name its templates give.</summary>
 <Collection("Program")>
 Public Class OrganiseTests
     ReadOnly output As String = Samples()

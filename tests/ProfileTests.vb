@@ -1,4 +1,4 @@
-''' <summary>Job 12: saving, selecting, loading and deleting profiles.</summary>
+''' <summary>Saving, selecting, loading and deleting profiles.</summary>
 <Collection("Program")>
 Public Class ProfileTests
     ReadOnly profile As String = Path.Combine(Folder, "profiles", "my profile.fsm")

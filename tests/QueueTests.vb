@@ -1,4 +1,4 @@
-''' <summary>Jobs 3, 4, 5, 7, 8 and 9: filling the queue, the templates, deleting, the output directory.</summary>
+''' <summary>Filling the queue, the templates, deleting, the output directory.</summary>
 <Collection("Program")>
 Public Class QueueTests
     Public Sub New(ByVal program As ProgramFixture)

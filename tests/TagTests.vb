@@ -1,4 +1,4 @@
-''' <summary>Job 6: a queued file's tags, read through Software's own readers, and its example path.</summary>
+''' <summary>A queued file's tags, read through Software's own readers, and its example path.</summary>
 <Collection("Program")>
 Public Class TagTests
     Public Sub New(ByVal program As ProgramFixture)

@@ -1,4 +1,4 @@
-''' <summary>Job 13: listing untagged files and editing their tags.</summary>
+''' <summary>Listing untagged files and editing their tags.</summary>
 <Collection("Program")>
 Public Class UntaggedTests
     Public Sub New(ByVal program As ProgramFixture)

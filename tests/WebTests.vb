@@ -1,4 +1,4 @@
-''' <summary>Jobs 15 and 18: the update check and activation, against the web server stand-in.</summary>
+''' <summary>The update check and activation, against the web server stand-in.</summary>
 <Collection("Program")>
 Public Class WebTests
     Implements IDisposable

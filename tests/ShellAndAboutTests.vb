@@ -1,6 +1,6 @@
-''' <summary>Jobs 11, 14, 16 and 17: the log folder, About, the bug-tracker and site links, opening a queued file.</summary>
+''' <summary>The log folder, About, the bug-tracker and site links, opening a queued file.</summary>
 <Collection("Program")>
-Public Class OtherJobTests
+Public Class ShellAndAboutTests
     ReadOnly recorder As String = Path.Combine(Samples(), "explorer.exe")
 
     ''' <summary>A program that writes down what it was asked to open, standing in for the shell or a browser.</summary>
