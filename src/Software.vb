@@ -11,7 +11,7 @@ Public Class Software
     Dim ver As String = "1.211"
     Dim log As Integer = 1
     Dim noprof As Integer = 0
-    Dim filefname As String
+    Dim fileext As String
     Public Shared langdir As String = System.AppDomain.CurrentDomain.BaseDirectory & "lang"
     Dim m_UltraID3 As New HundredMilesSoftware.UltraID3Lib.UltraID3
     Dim s As String
@@ -431,8 +431,8 @@ Public Class Software
         Dim curstatus As String
         Dim LogDir As String = System.AppDomain.CurrentDomain.BaseDirectory & "logs"
         Dim strPath As String
-        Dim DirEx, oDirInfo, Artist, album, Track, TagArtist, Genre, Year, Title As String
-        Dim filename, TagName, TagAlbum As String
+        Dim DirEx, FirstLetter, album, Track, Artist, Genre, Year, Title As String
+        Dim filename, SourceName As String
         Dim extension As String
         Dim CurDate As String
         If DoLog.Checked = True Then
@@ -490,9 +490,9 @@ Public Class Software
             DeleteAllBut.Enabled = False
             ButChooseOutput.Enabled = False
             FileList2.Enabled = False
-            Dim complicated, easy As String
-            complicated = FolderStructure.Text
-            easy = Mp3format.Text
+            Dim folderTemplate, fileTemplate As String
+            folderTemplate = FolderStructure.Text
+            fileTemplate = Mp3format.Text
             Dim i As Integer
 
             ProgressBar.Maximum = FileList2.Rows.Count * 3
@@ -509,22 +509,22 @@ Public Class Software
                 Else
                     Application.DoEvents()
                     DirEx = FileList2.Rows.Item(i).Cells(0).Value.ToString
-                    TagName = Mid(DirEx, InStrRev(DirEx, Path.DirectorySeparatorChar) + 1).ToString
-                    Dim Arr1() As String = TagName.Split(".")
-                    Dim TagName2 As String = ""
-                    For i2 As Int32 = 0 To Arr1.Length - 2
+                    SourceName = Mid(DirEx, InStrRev(DirEx, Path.DirectorySeparatorChar) + 1).ToString
+                    Dim NameParts() As String = SourceName.Split(".")
+                    Dim OriginalName As String = ""
+                    For i2 As Int32 = 0 To NameParts.Length - 2
                         If i2 > 0 Then
-                            TagName2 &= "." & Arr1(i2)
+                            OriginalName &= "." & NameParts(i2)
                         Else
-                            TagName2 = Arr1(i2)
+                            OriginalName = NameParts(i2)
                         End If
                     Next
-                    filename = TagName2
-                    extension = "." & Arr1(Arr1.Length - 1)
+                    filename = OriginalName
+                    extension = "." & NameParts(NameParts.Length - 1)
                     If FileExists(DirEx) = True Then
-                        filefname = DirEx.Substring(DirEx.LastIndexOf("."c) + 1).ToLower
+                        fileext = DirEx.Substring(DirEx.LastIndexOf("."c) + 1).ToLower
 
-                        If filefname = "mp3" Then
+                        If fileext = "mp3" Then
                             ReadMP3(DirEx)
                             Me.Update()
 
@@ -550,15 +550,15 @@ Public Class Software
                             End If
                             If m_UltraID3.ID3v23Tag.Artist = "" Then
                                 If m_UltraID3.ID3v1Tag.Artist = "" Then
-                                    TagArtist = "Unknown Artist"
-                                    Artist = "Rest"
+                                    Artist = "Unknown Artist"
+                                    FirstLetter = "Rest"
                                 Else
-                                    TagArtist = m_UltraID3.ID3v1Tag.Artist
-                                    Artist = TagArtist.Substring(0, 1)
+                                    Artist = m_UltraID3.ID3v1Tag.Artist
+                                    FirstLetter = Artist.Substring(0, 1)
                                 End If
                             Else
-                                TagArtist = m_UltraID3.ID3v23Tag.Artist
-                                Artist = TagArtist.Substring(0, 1)
+                                Artist = m_UltraID3.ID3v23Tag.Artist
+                                FirstLetter = Artist.Substring(0, 1)
                             End If
                             If m_UltraID3.ID3v23Tag.Title = "" Then
                                 If m_UltraID3.ID3v1Tag.Title = "" Then
@@ -591,7 +591,7 @@ Public Class Software
                             End If
                         Else
                             Try
-                                If filefname = "wma" Then
+                                If fileext = "wma" Then
                                     Year = New WMAID3Tag(DirEx).year.ToString
                                     If Year = "" Then
                                         Year = "-1"
@@ -602,12 +602,11 @@ Public Class Software
                                     If Title = "" Then
                                         Title = "Unknown Title"
                                     End If
-                                    TagArtist = New WMAID3Tag(DirEx).artist
-                                    If TagArtist = "" Then
-                                        TagArtist = ""
-                                        Artist = "Rest"
+                                    Artist = New WMAID3Tag(DirEx).artist
+                                    If Artist = "" Then
+                                        FirstLetter = "Rest"
                                     Else
-                                        Artist = TagArtist.Substring(0, 1)
+                                        FirstLetter = Artist.Substring(0, 1)
                                     End If
                                     Track = CStr(New WMAID3Tag(DirEx).track)
                                     If Len(Track) = 0 Then
@@ -618,9 +617,9 @@ Public Class Software
                                     album = New WMAID3Tag(DirEx).album
                                 Else
                                     ' ogg and flac are named from their Xiph comments, the year as their reader shows it.
-                                    Dim xiph As Object = If(filefname = "ogg", CObj(New Luminescence.Xiph.OggTagger(DirEx)), New Luminescence.Xiph.FlacTagger(DirEx))
-                                    TagArtist = xiph.artist
-                                    Artist = If(TagArtist = "", "Rest", TagArtist.Substring(0, 1))
+                                    Dim xiph As Object = If(fileext = "ogg", CObj(New Luminescence.Xiph.OggTagger(DirEx)), New Luminescence.Xiph.FlacTagger(DirEx))
+                                    Artist = xiph.artist
+                                    FirstLetter = If(Artist = "", "Rest", Artist.Substring(0, 1))
                                     Title = xiph.title
                                     album = xiph.album
                                     Genre = xiph.genre
@@ -629,8 +628,8 @@ Public Class Software
                                 End If
                             Catch ex As Exception
                                 ' An unreadable file is named as an untagged one, not from the file before it.
-                                TagArtist = "Unknown Artist"
-                                Artist = "Rest"
+                                Artist = "Unknown Artist"
+                                FirstLetter = "Rest"
                                 Title = "Unknown Title"
                                 album = "Unknown Album"
                                 Genre = "Unknown Genre"
@@ -641,13 +640,13 @@ Public Class Software
                         Application.DoEvents()
                         album = CStr(replaceraretekens(album, True))
                         Title = CStr(replaceraretekens(Title, True))
-                        TagArtist = CStr(replaceraretekens(TagArtist, True))
+                        Artist = CStr(replaceraretekens(Artist, True))
                         Genre = CStr(replaceraretekens(Genre, True))
                         Year = CStr(replaceraretekens(Year, True))
                         Dim SourcePath As String = DirEx
-                        DirEx = Replace(complicated, "%album%", album)
-                        DirEx = Replace(DirEx, "%firstletter%", Artist)
-                        DirEx = Replace(DirEx, "%artist%", TagArtist)
+                        DirEx = Replace(folderTemplate, "%album%", album)
+                        DirEx = Replace(DirEx, "%firstletter%", FirstLetter)
+                        DirEx = Replace(DirEx, "%artist%", Artist)
                         DirEx = Replace(DirEx, "%year%", Year)
                         DirEx = Replace(DirEx, "%genre%", Genre)
                         DirEx = CStr(replaceraretekens(DirEx, False))
@@ -658,10 +657,10 @@ Public Class Software
                         DirEx = Replace(DirEx, "|", "")
                         DirEx = Replace(DirEx, "<", "")
                         DirEx = Replace(DirEx, """", "")
-                        filename = Replace(easy, "%title%", Title)
-                        filename = Replace(filename, "%artist%", TagArtist)
+                        filename = Replace(fileTemplate, "%title%", Title)
+                        filename = Replace(filename, "%artist%", Artist)
                         filename = Replace(filename, "%album%", album)
-                        filename = Replace(filename, "%original%", TagName2)
+                        filename = Replace(filename, "%original%", OriginalName)
                         filename = Replace(filename, "%tracknr%", Track)
                         filename = Replace(filename, "%year%", Year)
                         filename = Replace(filename, "%genre%", Genre)
@@ -687,7 +686,7 @@ Public Class Software
                         ProgressBar.Value += 1
                         If Not insideOutput Then
                             errors = errors + 1
-                            If log = 1 Then oWrite.WriteLine(CurDate & " - Error: Target path lies outside the output directory (" & TagName & ")!")
+                            If log = 1 Then oWrite.WriteLine(CurDate & " - Error: Target path lies outside the output directory (" & SourceName & ")!")
                             ProgressBar.Value += 1
                         ElseIf FolderExists(OutputDir & "\" & DirEx) = False Then
                             MsgBox(Language.lang_CannotCreateDirectoryWriteProtection)
@@ -695,7 +694,7 @@ Public Class Software
                                 oWrite.WriteLine()
                                 oWrite.WriteLine()
                                 oWrite.WriteLine("---------------------------------------------------------")
-                                oWrite.WriteLine(CurDate & " Error: Folder cannot be created.. (" & TagName & ")!")
+                                oWrite.WriteLine(CurDate & " Error: Folder cannot be created.. (" & SourceName & ")!")
                             End If
                             started = 0
                         Else
@@ -709,7 +708,7 @@ Public Class Software
                                 End Try
                                 If FileExists(OutputDir & "\" & DirEx & "\" & filename) = True Then
                                     If chksucces.Checked = True And log = 1 Then
-                                        oWrite.WriteLine(CurDate & " (" & DirEx & ")  File Copied Successfully (" & TagName & ")!")
+                                        oWrite.WriteLine(CurDate & " (" & DirEx & ")  File Copied Successfully (" & SourceName & ")!")
                                     End If
                                     If delaftertransfer.Checked = True Then
                                         Try
@@ -718,7 +717,7 @@ Public Class Software
                                         End Try
                                         If FileExists(SourcePath) = True Then
                                             If log = 1 Then
-                                                oWrite.WriteLine(CurDate & " (" & SourcePath & ")  Error Deleting Source File (" & TagName & ")!")
+                                                oWrite.WriteLine(CurDate & " (" & SourcePath & ")  Error Deleting Source File (" & SourceName & ")!")
                                             End If
                                             errors = errors + 1
                                         End If
@@ -726,17 +725,17 @@ Public Class Software
                                     succes = succes + 1
                                 Else
                                     errors = errors + 1
-                                    If log = 1 Then oWrite.WriteLine(CurDate & " - Error: File not Copied? (" & TagName & ")!")
+                                    If log = 1 Then oWrite.WriteLine(CurDate & " - Error: File not Copied? (" & SourceName & ")!")
                                 End If
                             Else
                                 errors = errors + 1
-                                If log = 1 Then oWrite.WriteLine(CurDate & " - Error: File allready exist [skipped] (" & TagName & ")!")
+                                If log = 1 Then oWrite.WriteLine(CurDate & " - Error: File allready exist [skipped] (" & SourceName & ")!")
                             End If
                             ProgressBar.Value += 1
                         End If
                     Else
                         errors = errors + 1
-                        If log = 1 Then oWrite.WriteLine(CurDate & " - Error: File not found (" & TagName & ")!")
+                        If log = 1 Then oWrite.WriteLine(CurDate & " - Error: File not found (" & SourceName & ")!")
                     End If
                 End If
 
