@@ -22,7 +22,7 @@ Public Class SaveProfile
         Me.DialogResult = DialogResult.Cancel
     End Sub
 
-    Private Sub tb_saveprofile_TextChanged1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_saveprofile.TextChanged
+    Private Sub tb_saveprofile_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tb_saveprofile.TextChanged
         ' Each assignment to Text raises TextChanged again; the nested call finds nothing left to
         ' strip, so the recursion stops after one level.
         tb_saveprofile.Text = tb_saveprofile.Text.Replace("/", "")
@@ -47,7 +47,7 @@ Public Class SaveProfile
 
     End Sub
 
-    Private Sub but_saveprofile_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_saveprofile.Click
+    Private Sub but_saveprofile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_saveprofile.Click
         If tb_saveprofile.TextLength > 0 Then
             If Software.FileExists(System.AppDomain.CurrentDomain.BaseDirectory + "profiles/" + tb_saveprofile.Text + ".fsm") Then
                 ' If the user declines, nothing is written and the dialog stays open.
