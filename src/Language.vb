@@ -11,8 +11,8 @@ Public Class Language
     ''' and slots run from 0 to 50.
     ''' </summary>
     Dim langfile(50) As String
-    Dim langnam
-    Dim langrev
+    Dim langnam As String
+    Dim langrev As Integer
 
     Public Shared lang_Name
     Public Shared lang_CheckForUpdatesOnline
@@ -93,18 +93,18 @@ Public Class Language
             ' An empty language folder, or a missing one, leaves the list empty and shows no
             ' message.
             If langfiles.Count > 0 Then
-                Dim langvoid As Object = 0
+                Dim outdated As Integer = 0
                 For j As Integer = 0 To langfiles.Count - 1
                     ' Keeps only the part after the last directory separator, e.g.
                     ' "...\lang\English.ini" gives "English.ini".
-                    langnam = Mid(langfiles(j), InStrRev(langfiles(j), Path.DirectorySeparatorChar) + 1).ToString
+                    langnam = Mid(langfiles(j), InStrRev(langfiles(j), Path.DirectorySeparatorChar) + 1)
                     Dim lfile As New IniFile(Software.langdir + "\" + langnam)
                     ' This shared field is overwritten for every scanned file. After loading it
                     ' holds the last file's name until a selection sets it again.
                     lang_Name = lfile.GetString("General", "Name", "{General:Name}")
                     ' A missing Revision key reads as 0. Only files with revision 3 or higher are
                     ' listed; all others count as outdated.
-                    langrev = (lfile.GetInteger("General", "Revision", 0))
+                    langrev = lfile.GetInteger("General", "Revision", 0)
                     ' A file whose Name is "Unknown" is skipped silently and is not counted as
                     ' outdated.
                     If lang_Name = "Unknown" Then
@@ -112,15 +112,15 @@ Public Class Language
                         ' The slot index is the list's item count before the Add, so langfile(i)
                         ' always holds the file for list item i. The last four characters (".ini")
                         ' are cut off, so "English.ini" is stored as "English".
-                        langfile(lang_list.Items.Count) = langnam.ToString.Substring(0, langnam.ToString.Length - 4)
+                        langfile(lang_list.Items.Count) = langnam.Substring(0, langnam.Length - 4)
                         lang_list.Items.Add(lang_Name)
                     Else
-                        langvoid += 1
+                        outdated += 1
                     End If
                 Next
                 ' Only files below revision 3 are counted here, not the "Unknown" ones.
-                If langvoid > 0 Then
-                    MessageBox.Show("You have " + langvoid.ToString + " Outdated LanguageFiles!")
+                If outdated > 0 Then
+                    MessageBox.Show("You have " + outdated.ToString + " Outdated LanguageFiles!")
                 End If
             End If
         End If
@@ -132,13 +132,13 @@ Public Class Language
         If lang_list.SelectedIndex > -1 Then
             ' The path is rebuilt from the stored base name, so it has to match the file found by
             ' LoadLangs.
-            Dim lfile As New IniFile(Software.langdir + "\" + langfile(lang_list.SelectedIndex).ToString + ".ini")
+            Dim lfile As New IniFile(Software.langdir + "\" + langfile(lang_list.SelectedIndex) + ".ini")
             txt_langnam.Text = lfile.GetString("General", "Name", "{General:Name}")
             ' The flag comes from an embedded resource named "Mp3_F_S_M." plus the language file's
             ' base name plus ".png", so "English.ini" needs "Mp3_F_S_M.English.png". A language
             ' without such a resource shows no flag.
-            Dim flag As IO.Stream = Me.GetType().Assembly.GetManifestResourceStream("Mp3_F_S_M." + langfile(lang_list.SelectedIndex).ToString + ".png")
-            pic_langflag.Image() = If(flag Is Nothing, Nothing, Image.FromStream(flag))
+            Dim flag As IO.Stream = Me.GetType().Assembly.GetManifestResourceStream("Mp3_F_S_M." + langfile(lang_list.SelectedIndex) + ".png")
+            pic_langflag.Image = If(flag Is Nothing, Nothing, Image.FromStream(flag))
             lab_rev.Text = lfile.GetString("General", "Creator", "{General:Creator}")
             ' Every default has the form "{Section:Key}", so a key missing from the file shows up
             ' visibly in the interface instead of as blank text.
