@@ -27,15 +27,10 @@ Public Class badlytagged
             ' A file whose tags raise an exception is left out, and the scan goes on with the next.
             For j = 0 To (Software.FileList2.Rows.Count()) - 1
                 Try
-                    Dim ext
                     Dim fname = Software.FileList2.Rows(j).Cells(0).Value.ToString
-                    ext = fname
                     ' This keeps the text after the last dot, lowercased. A name with no dot gives
                     ' -1 + 1 = 0, so the whole name is used and it never equals "mp3".
-                    ext = ext.Substring(ext.LastIndexOf(".") + 1).ToLower
-                    Dim fullid3_artist As Object
-                    Dim fullid3_title As Object
-                    Dim fullid3_album As Object
+                    Dim ext = fname.Substring(fname.LastIndexOf(".") + 1).ToLower
                     Dim id3_artist As Object = ""
                     Dim id3_title As Object = ""
                     Dim id3_album As Object = ""
@@ -43,18 +38,9 @@ Public Class badlytagged
                     ' 1 to 3 of FileList2.
                     If ext = "mp3" Then
                         m_UltraID3.Read(fname)
-                        Dim id3v2tag As ID3v23Tag
-                        id3v2tag = m_UltraID3.ID3v23Tag
-                        fullid3_artist = id3v2tag.Artist
-                        fullid3_title = id3v2tag.Title
-                        fullid3_album = id3v2tag.Album
-                        id3v2tag = Nothing
-                        Dim idv1tag As ID3v1Tag
-                        idv1tag = m_UltraID3.ID3v1Tag
-                        id3_artist = idv1tag.Artist
-                        id3_title = idv1tag.Title
-                        id3_album = idv1tag.Album
-                        idv1tag = Nothing
+                        id3_artist = m_UltraID3.ID3v1Tag.Artist
+                        id3_title = m_UltraID3.ID3v1Tag.Title
+                        id3_album = m_UltraID3.ID3v1Tag.Album
                     Else
                         id3_artist = Software.FileList2.Rows(j).Cells(1).Value.ToString()
                         id3_title = Software.FileList2.Rows(j).Cells(2).Value.ToString()
@@ -90,10 +76,8 @@ Public Class badlytagged
         If fl_untagged.SelectedRows.Count > 0 AndAlso fl_untagged.SelectedRows(0).Cells(0).Value IsNot Nothing Then
             dg_append.Rows.Clear()
             Dim fname = fl_untagged.SelectedRows(0).Cells(0).Value.ToString
-            lab_fname.Text = Language.lang_filename.ToString + " " + fname
-            Dim ext
-            ext = fname
-            ext = ext.Substring(ext.LastIndexOf(".") + 1).ToLower
+            lab_fname.Text = Language.lang_filename + " " + fname
+            Dim ext = fname.Substring(fname.LastIndexOf(".") + 1).ToLower
             Dim fullid3_artist
             Dim fullid3_title
             Dim fullid3_album
@@ -102,18 +86,12 @@ Public Class badlytagged
             Dim id3_album = ""
             If ext = "mp3" Then
                 m_UltraID3.Read(fname)
-                Dim id3v2tag As ID3v23Tag
-                id3v2tag = m_UltraID3.ID3v23Tag
-                fullid3_artist = id3v2tag.Artist
-                fullid3_title = id3v2tag.Title
-                fullid3_album = id3v2tag.Album
-                id3v2tag = Nothing
-                Dim idv1tag As ID3v1Tag
-                idv1tag = m_UltraID3.ID3v1Tag
-                id3_artist = idv1tag.Artist
-                id3_title = idv1tag.Title
-                id3_album = idv1tag.Album
-                idv1tag = Nothing
+                fullid3_artist = m_UltraID3.ID3v23Tag.Artist
+                fullid3_title = m_UltraID3.ID3v23Tag.Title
+                fullid3_album = m_UltraID3.ID3v23Tag.Album
+                id3_artist = m_UltraID3.ID3v1Tag.Artist
+                id3_title = m_UltraID3.ID3v1Tag.Title
+                id3_album = m_UltraID3.ID3v1Tag.Album
                 ' The hidden fourth column keeps the value as it was read, while column 2 takes
                 ' the edit.
                 dg_append.Rows.Add(False, "ID3V1_artist", id3_artist, id3_artist)
@@ -128,7 +106,7 @@ Public Class badlytagged
                 but_save.Enabled = True
             Else
                 ' These rows fill only two cells, and the save button is disabled for them.
-                dg_append.Rows.Add(False, ext.ToString.ToUpper & "-files are")
+                dg_append.Rows.Add(False, ext.ToUpper & "-files are")
                 dg_append.Rows.Add(False, "NOT Supported (yet)!")
                 but_save.Enabled = False
 
@@ -140,10 +118,8 @@ Public Class badlytagged
 
     Private Sub but_save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_save.Click
         If fl_untagged.SelectedRows.Count = 0 Then Exit Sub
-        Dim ext
         Dim fname = fl_untagged.SelectedRows(0).Cells(0).Value.ToString
-        ext = fname
-        ext = ext.Substring(ext.LastIndexOf(".") + 1).ToLower
+        Dim ext = fname.Substring(fname.LastIndexOf(".") + 1).ToLower
         If ext = "mp3" Then
             For j = 0 To (dg_append.Rows.Count()) - 1
                 ' Rows are added unchecked (False), so only ticked rows are saved.
@@ -184,12 +160,12 @@ Public Class badlytagged
                     End With
                 End If
             Next
-            Dim z = lb_fileswithout.SelectedIndex
+            Dim filterIndex = lb_fileswithout.SelectedIndex
             lb_fileswithout.SelectedIndex = 0
             ' Setting the index it already has raises no SelectedIndexChanged, so it passes
-            ' through 0 first. Coming back to z rescans the files, and a file whose searched field
+            ' through 0 first. Coming back to it rescans the files, and a file whose searched field
             ' is now filled drops out of the list.
-            lb_fileswithout.SelectedIndex = z
+            lb_fileswithout.SelectedIndex = filterIndex
         Else
             MessageBox.Show("File not supported!")
         End If
