@@ -2,19 +2,18 @@ Imports System.IO
 
 Public Class Software
     Public Shared logfl As String
-    Dim xmlreader As Xml.XmlTextReader
     Dim oWrite As IO.StreamWriter
     Dim InputDir As String
     Public Shared OutputDir As String
     Dim logfiledir As String = System.AppDomain.CurrentDomain.BaseDirectory & "logs"
-    Dim Doselect, started, errors, succes, NextFile As Integer
+    Dim Doselect, started, errors, succes As Integer
     Dim ver As String = "1.211"
     Dim log As Integer = 1
     Dim noprof As Integer = 0
     Dim fileext As String
     Public Shared langdir As String = System.AppDomain.CurrentDomain.BaseDirectory & "lang"
     Dim m_UltraID3 As New HundredMilesSoftware.UltraID3Lib.UltraID3
-    Dim s As String
+    Dim ext As String
 
 #Region "file+directory_browsing , Listbox code.. etc"
 
@@ -52,18 +51,17 @@ Public Class Software
 #Region "File Exists"
 
     Private Sub ReadTrack(ByVal trackFileName As String)
-        s = trackFileName
-        s = s.Substring(s.LastIndexOf("."c) + 1).ToLower
-        If s = "mp3" Then
+        ext = trackFileName.Substring(trackFileName.LastIndexOf("."c) + 1).ToLower
+        If ext = "mp3" Then
             ReadMP3(trackFileName)
         Else
-            If s = "wma" Then
+            If ext = "wma" Then
                 ReadWMA(trackFileName)
             Else
-                If s = "flac" Then
+                If ext = "flac" Then
                     ReadFlac(trackFileName)
                 Else
-                    If s = "ogg" Then
+                    If ext = "ogg" Then
                         ReadOgg(trackFileName)
                     End If
                 End If
@@ -233,20 +231,19 @@ Public Class Software
         ReplaceOrUnknown = Replace(Expression, Find, Replacement)
     End Function
     Public Function creExample()
-        Dim flenaam, fextension, fullpath As String
+        Dim flenaam, fullpath As String
         Dim template, tempbeide, tempmp3 As String
         template = FolderStructure.Text
         tempmp3 = Mp3format.Text
 
         fullpath = FileList2.SelectedRows(0).Cells(0).Value.ToString
-        fextension = fullpath.Substring(s.LastIndexOf("."c) + 1).ToLower
 
         tempbeide = ReplaceOrUnknown(template, "%album%", Albumtxt.Text, "Album")
         tempbeide = Replace(tempbeide, "%firstletter%", firstlettertxt.Text)
         tempbeide = ReplaceOrUnknown(tempbeide, "%artist%", Artisttxt.Text, "Artist")
         tempbeide = Replace(tempbeide, "%year%", yeartxt.Text)
         tempbeide = ReplaceOrUnknown(tempbeide, "%genre%", genretxt.Text, "Genre")
-        tempbeide = CStr(replaceraretekens(tempbeide, False))
+        tempbeide = replaceraretekens(tempbeide, False)
         tempbeide = Replace(tempbeide, ":", "")
         tempbeide = Replace(tempbeide, "*", "")
         tempbeide = Replace(tempbeide, "?", "")
@@ -298,7 +295,7 @@ Public Class Software
                 If myFiles.Count > 0 Then
 
                     For j = 0 To myFiles.Count - 1
-                        sc = Mid(myFiles(j), InStrRev(myFiles(j), Path.DirectorySeparatorChar) + 1).ToString
+                        sc = Mid(myFiles(j), InStrRev(myFiles(j), Path.DirectorySeparatorChar) + 1)
                         lb_profiles.Items.Add(sc.Substring(0, sc.Length - 4))
                     Next j
                 End If
@@ -340,14 +337,14 @@ Public Class Software
         FileCount.Update()
         Return 1
     End Function
-    Public Function ColumnExists(ByVal DataTable As DataGridView, ByVal RowName As String) As Boolean
-        ColumnExists = False
+    Public Function RowExists(ByVal grid As DataGridView, ByVal fname As String) As Boolean
+        RowExists = False
 
-        If DataTable.Rows.Count > 0 Then
-            Dim Row As Object
-            For Each Row In DataTable.Rows
-                If Row.Cells(0).Value = RowName Then
-                    ColumnExists = True
+        If grid.Rows.Count > 0 Then
+            Dim row As Object
+            For Each row In grid.Rows
+                If row.Cells(0).Value = fname Then
+                    RowExists = True
                 End If
             Next
         End If
@@ -359,21 +356,20 @@ Public Class Software
         Next
     End Sub
     Public Function AddFileToListbox(ByVal fname As String)
-        s = fname
-        s = s.Substring(s.LastIndexOf("."c) + 1).ToLower
-        If s = "mp3" Then
-            If ColumnExists(FileList2, fname) = False Then
+        ext = fname.Substring(fname.LastIndexOf("."c) + 1).ToLower
+        If ext = "mp3" Then
+            If RowExists(FileList2, fname) = False Then
                 ReadMP3(fname)
                 FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
             End If
         Else
-            If s = "wma" Then
+            If ext = "wma" Then
                 If ReadWMA(fname) Then FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
             Else
-                If s = "flac" Then
+                If ext = "flac" Then
                     If ReadFlac(fname) Then FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
                 Else
-                    If s = "ogg" Then
+                    If ext = "ogg" Then
                         If ReadOgg(fname) Then FileList2.Rows.Add(fname, Artisttxt.Text, Titletxt.Text, Albumtxt.Text, fname)
                     End If
                 End If
@@ -509,7 +505,7 @@ Public Class Software
                 Else
                     Application.DoEvents()
                     DirEx = FileList2.Rows.Item(i).Cells(0).Value.ToString
-                    SourceName = Mid(DirEx, InStrRev(DirEx, Path.DirectorySeparatorChar) + 1).ToString
+                    SourceName = Mid(DirEx, InStrRev(DirEx, Path.DirectorySeparatorChar) + 1)
                     Dim NameParts() As String = SourceName.Split(".")
                     Dim OriginalName As String = ""
                     For i2 As Int32 = 0 To NameParts.Length - 2
@@ -638,18 +634,18 @@ Public Class Software
                             End Try
                         End If
                         Application.DoEvents()
-                        album = CStr(replaceraretekens(album, True))
-                        Title = CStr(replaceraretekens(Title, True))
-                        Artist = CStr(replaceraretekens(Artist, True))
-                        Genre = CStr(replaceraretekens(Genre, True))
-                        Year = CStr(replaceraretekens(Year, True))
+                        album = replaceraretekens(album, True)
+                        Title = replaceraretekens(Title, True)
+                        Artist = replaceraretekens(Artist, True)
+                        Genre = replaceraretekens(Genre, True)
+                        Year = replaceraretekens(Year, True)
                         Dim SourcePath As String = DirEx
                         DirEx = Replace(folderTemplate, "%album%", album)
                         DirEx = Replace(DirEx, "%firstletter%", FirstLetter)
                         DirEx = Replace(DirEx, "%artist%", Artist)
                         DirEx = Replace(DirEx, "%year%", Year)
                         DirEx = Replace(DirEx, "%genre%", Genre)
-                        DirEx = CStr(replaceraretekens(DirEx, False))
+                        DirEx = replaceraretekens(DirEx, False)
                         DirEx = Replace(DirEx, ":", "")
                         DirEx = Replace(DirEx, "*", "")
                         DirEx = Replace(DirEx, "?", "")
@@ -739,7 +735,6 @@ Public Class Software
                     End If
                 End If
 
-                NextFile = 1
                 Me.Update()
 
                 If log = 1 Then oWrite.Close()
@@ -797,7 +792,7 @@ Public Class Software
     End Function
 #End Region
 #Region "speciaal"
-    Public Function replaceraretekens(ByVal input As String, ByVal alsobslash As Boolean)
+    Public Function replaceraretekens(ByVal input As String, ByVal alsobslash As Boolean) As String
         input = Replace(input, "/", "")
         If alsobslash = True Then input = Replace(input, "\", "")
         input = Replace(input, "?", "")
@@ -814,12 +809,12 @@ Public Class Software
 #End Region
 #Region "Other"
     Public Function RefreshAllID3()
-        Dim i
+        Dim i As Integer
         For i = 0 To FileList2.Rows.Count - 1
-            ReadTrack(FileList2.Rows.Item(CInt(i)).Cells(0).Value.ToString)
-            FileList2.Rows.Item(CInt(i)).Cells(1).Value = Artisttxt.Text.ToString
-            FileList2.Rows.Item(CInt(i)).Cells(2).Value = Titletxt.Text.ToString
-            FileList2.Rows.Item(CInt(i)).Cells(3).Value = Albumtxt.Text.ToString
+            ReadTrack(FileList2.Rows.Item(i).Cells(0).Value.ToString)
+            FileList2.Rows.Item(i).Cells(1).Value = Artisttxt.Text
+            FileList2.Rows.Item(i).Cells(2).Value = Titletxt.Text
+            FileList2.Rows.Item(i).Cells(3).Value = Albumtxt.Text
         Next
         Return 1
     End Function
@@ -1096,12 +1091,12 @@ Public Class Software
                 fname = FileList2.SelectedRows.Item(0).Cells(0).Value.ToString
                 If FileLen(fname) > 0 Then
                     ReadTrack(fname)
-                    If ColumnExists(FileList2, fname) = False Then Exit Sub
+                    If RowExists(FileList2, fname) = False Then Exit Sub
 
 
                     Dim Datei As String
                     Dim Parts() As String
-                    Datei = Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar) + 1).ToString
+                    Datei = Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar) + 1)
                     Parts = Datei.Split(".")
                     Dim Tmp As String = ""
                     For i As Int32 = 0 To Parts.Length - 2
@@ -1162,10 +1157,10 @@ Public Class Software
     Public Function UpdateSoftware(ByVal messages As Boolean)
         Dim list As String = UpdateCheck(0)
         Dim dt() As String = list.Split(New Char() {"-"c})
-        If IsNumeric(dt(0).ToString) Then
-            If dt(0).ToString > My.Application.Info.Version.ToString Then
-                If AskYesOrNo(Language.lang_ANewVersionVERIsAvailableDoYouWantToGoToTheDownloadPage.ToString.Replace("{VER}", dt(0).ToString), "Newer version Available", True) = True Then launchBrowser(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("htmlfile\shell\open\command", False).GetValue(Nothing).ToString.Split(New Char() {""""c})(1), dt(1).ToString)
-            ElseIf dt(0).ToString = My.Application.Info.Version.ToString Then
+        If IsNumeric(dt(0)) Then
+            If dt(0) > My.Application.Info.Version.ToString Then
+                If AskYesOrNo(Language.lang_ANewVersionVERIsAvailableDoYouWantToGoToTheDownloadPage.ToString.Replace("{VER}", dt(0)), "Newer version Available", True) = True Then launchBrowser(Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("htmlfile\shell\open\command", False).GetValue(Nothing).ToString.Split(New Char() {""""c})(1), dt(1))
+            ElseIf dt(0) = My.Application.Info.Version.ToString Then
                 If messages = True Then MessageBox.Show(Language.lang_YouHaveTheMostRecentVersionOfMP3FolderStructureMaker.ToString)
             Else
                 If messages = True Then MessageBox.Show(Language.lang_IncorrectUpdateInformationOnDorvinexOrg)
@@ -1222,13 +1217,6 @@ Public Class Software
                     ver = sr.ReadLine
                     link = sr.ReadLine
                     response.Close()
-                    Dim res As Integer
-                    If ver = My.Application.Info.Version.ToString Then
-                        res = 0
-                    ElseIf ver > My.Application.Info.Version.ToString Then
-                        res = 1
-                    End If
-
                     UpdateCheck = ver + "-" + link
                 Else
                     MessageBox.Show("Unable to get the latest information..")
@@ -1269,12 +1257,12 @@ Public Class Software
         Dim Reader As System.IO.StreamReader
         Reader = My.Computer.FileSystem.OpenTextFileReader(System.AppDomain.CurrentDomain.BaseDirectory & "profiles/" & lb_profiles.SelectedItem.ToString & ".fsm")
 
-        FolderStructure.Text = CStr(Reader.ReadLine)
-        Mp3format.Text = CStr(Reader.ReadLine)
+        FolderStructure.Text = Reader.ReadLine
+        Mp3format.Text = Reader.ReadLine
         delaftertransfer.Checked = CBool(Reader.ReadLine)
-        Dim r As Object = Reader.ReadLine
-        OutputDir = CStr(r)
-        FolderBrowserO.SelectedPath = CStr(r)
+        Dim r As String = Reader.ReadLine
+        OutputDir = r
+        FolderBrowserO.SelectedPath = r
         OutputDirInfo.Text = "(" & r & ")"
         Reader.Close()
     End Sub
@@ -1283,12 +1271,12 @@ Public Class Software
             Dim Reader As System.IO.StreamReader
             Reader = My.Computer.FileSystem.OpenTextFileReader(System.AppDomain.CurrentDomain.BaseDirectory & "profiles/" & lb_profiles.SelectedItem.ToString & ".fsm")
 
-            FolderStructure.Text = CStr(Reader.ReadLine)
-            Mp3format.Text = CStr(Reader.ReadLine)
+            FolderStructure.Text = Reader.ReadLine
+            Mp3format.Text = Reader.ReadLine
             delaftertransfer.Checked = CBool(Reader.ReadLine)
-            Dim r As Object = Reader.ReadLine
-            FolderBrowserO.SelectedPath = CStr(r)
-            OutputDir = CStr(r)
+            Dim r As String = Reader.ReadLine
+            FolderBrowserO.SelectedPath = r
+            OutputDir = r
             OutputDirInfo.Text = "(" & r & ")"
             Reader.Close()
         End If
@@ -1336,10 +1324,7 @@ Public Class Software
         RefreshAllID3()
 
     End Sub
-    Private Sub LoadProfileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
-    End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_saveprofile.Click
+    Private Sub but_saveprofile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles but_saveprofile.Click
         SaveProfile.ShowDialog()
     End Sub
 #End Region
