@@ -231,42 +231,42 @@ Public Class Software
         ReplaceOrUnknown = Replace(Expression, Find, Replacement)
     End Function
     Public Function creExample()
-        Dim flenaam, fullpath As String
-        Dim template, tempbeide, tempmp3 As String
-        template = FolderStructure.Text
-        tempmp3 = Mp3format.Text
+        Dim filename, fullpath As String
+        Dim folderTemplate, folder, fileTemplate As String
+        folderTemplate = FolderStructure.Text
+        fileTemplate = Mp3format.Text
 
         fullpath = FileList2.SelectedRows(0).Cells(0).Value.ToString
 
-        tempbeide = ReplaceOrUnknown(template, "%album%", Albumtxt.Text, "Album")
-        tempbeide = Replace(tempbeide, "%firstletter%", firstlettertxt.Text)
-        tempbeide = ReplaceOrUnknown(tempbeide, "%artist%", Artisttxt.Text, "Artist")
-        tempbeide = Replace(tempbeide, "%year%", yeartxt.Text)
-        tempbeide = ReplaceOrUnknown(tempbeide, "%genre%", genretxt.Text, "Genre")
-        tempbeide = replaceraretekens(tempbeide, False)
-        tempbeide = Replace(tempbeide, ":", "")
-        tempbeide = Replace(tempbeide, "*", "")
-        tempbeide = Replace(tempbeide, "?", "")
-        tempbeide = Replace(tempbeide, ">", "")
-        tempbeide = Replace(tempbeide, "|", "")
-        tempbeide = Replace(tempbeide, "<", "")
-        tempbeide = Replace(tempbeide, """", "")
-        flenaam = ReplaceOrUnknown(tempmp3, "%title%", Titletxt.Text, "Title")
-        flenaam = ReplaceOrUnknown(flenaam, "%artist%", Artisttxt.Text, "Artist")
-        flenaam = ReplaceOrUnknown(flenaam, "%album%", Albumtxt.Text, "Album")
-        flenaam = Replace(flenaam, "%original%", Fnametxt.Text)
-        flenaam = Replace(flenaam, "%tracknr%", tracknrtxt.Text)
-        flenaam = Replace(flenaam, "%year%", yeartxt.Text)
-        flenaam = ReplaceOrUnknown(flenaam, "%genre%", genretxt.Text, "Genre")
-        flenaam = Replace(flenaam, ":", "")
-        flenaam = Replace(flenaam, "*", "")
-        flenaam = Replace(flenaam, "?", "")
-        flenaam = Replace(flenaam, ">", "")
-        flenaam = Replace(flenaam, "<", "")
-        flenaam = Replace(flenaam, "|", "")
-        flenaam = Replace(flenaam, """", "")
+        folder = ReplaceOrUnknown(folderTemplate, "%album%", Albumtxt.Text, "Album")
+        folder = Replace(folder, "%firstletter%", firstlettertxt.Text)
+        folder = ReplaceOrUnknown(folder, "%artist%", Artisttxt.Text, "Artist")
+        folder = Replace(folder, "%year%", yeartxt.Text)
+        folder = ReplaceOrUnknown(folder, "%genre%", genretxt.Text, "Genre")
+        folder = replaceraretekens(folder, False)
+        folder = Replace(folder, ":", "")
+        folder = Replace(folder, "*", "")
+        folder = Replace(folder, "?", "")
+        folder = Replace(folder, ">", "")
+        folder = Replace(folder, "|", "")
+        folder = Replace(folder, "<", "")
+        folder = Replace(folder, """", "")
+        filename = ReplaceOrUnknown(fileTemplate, "%title%", Titletxt.Text, "Title")
+        filename = ReplaceOrUnknown(filename, "%artist%", Artisttxt.Text, "Artist")
+        filename = ReplaceOrUnknown(filename, "%album%", Albumtxt.Text, "Album")
+        filename = Replace(filename, "%original%", Fnametxt.Text)
+        filename = Replace(filename, "%tracknr%", tracknrtxt.Text)
+        filename = Replace(filename, "%year%", yeartxt.Text)
+        filename = ReplaceOrUnknown(filename, "%genre%", genretxt.Text, "Genre")
+        filename = Replace(filename, ":", "")
+        filename = Replace(filename, "*", "")
+        filename = Replace(filename, "?", "")
+        filename = Replace(filename, ">", "")
+        filename = Replace(filename, "<", "")
+        filename = Replace(filename, "|", "")
+        filename = Replace(filename, """", "")
 
-        exampletxt.Text = tempbeide & "\" & flenaam & fextensiontxt.Text
+        exampletxt.Text = folder & "\" & filename & fextensiontxt.Text
 
         creExample = 1
     End Function
@@ -424,9 +424,8 @@ Public Class Software
         End If
     End Function
     Public Function Start()
-        Dim curstatus As String
         Dim LogDir As String = System.AppDomain.CurrentDomain.BaseDirectory & "logs"
-        Dim strPath As String
+        Dim logTime As String
         Dim DirEx, FirstLetter, album, Track, Artist, Genre, Year, Title As String
         Dim filename, SourceName As String
         Dim extension As String
@@ -450,9 +449,9 @@ Public Class Software
             End If
             If log = 1 Then
                 Try
-                    strPath = TimeString
-                    strPath = Replace(strPath, ":", "")
-                    logfl = "/log (" & DateString & " " & strPath & ").txt"
+                    logTime = TimeString
+                    logTime = Replace(logTime, ":", "")
+                    logfl = "/log (" & DateString & " " & logTime & ").txt"
                     CurDate = "[" & DateString & " - " & TimeString & "]"
 
                     oWrite = File.AppendText(LogDir & "\" & logfl)
@@ -823,8 +822,8 @@ Public Class Software
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim reads As Integer = 0
-        Dim doneread As Boolean = True
+        Dim savedLanguage As Integer = 0
+        Dim askLanguage As Boolean = True
         Language.LoadLangs()
 
         Me.Text = "Mp3 Folder Structure Maker v" & My.Application.Info.Version.ToString & " (by dorvinex.org)"
@@ -840,26 +839,26 @@ Public Class Software
                 Output = My.Computer.FileSystem.OpenTextFileWriter(System.AppDomain.CurrentDomain.BaseDirectory & "settings.conf", False)
                 Output.WriteLine(0)
                 Output.Close()
-                doneread = True
+                askLanguage = True
             Else
                 Dim Reader As System.IO.StreamReader
                 Reader = My.Computer.FileSystem.OpenTextFileReader(System.AppDomain.CurrentDomain.BaseDirectory & "settings.conf")
-                reads = CInt(Reader.ReadLine)
+                savedLanguage = CInt(Reader.ReadLine)
                 Reader.Close()
 
-                If IsNumeric(reads) Then
-                    doneread = False
+                If IsNumeric(savedLanguage) Then
+                    askLanguage = False
                 Else
-                    doneread = True
+                    askLanguage = True
                 End If
             End If
         Catch ex As Exception
             MessageBox.Show("Settings Won't be saved, Write Restrictions")
         End Try
-        If reads > -1 Then
-            If reads = 0 Then
+        If savedLanguage > -1 Then
+            If savedLanguage = 0 Then
                 If Language.lang_list.Items.Count > 0 Then
-                    Language.lang_list.SelectedIndex = Int(reads)
+                    Language.lang_list.SelectedIndex = savedLanguage
                 Else
                     MessageBox.Show("There are no languages installed!")
                     End
@@ -870,7 +869,7 @@ Public Class Software
         End If
 
 
-        If doneread = True Then
+        If askLanguage = True Then
             Do While Language.ShowDialog <> Windows.Forms.DialogResult.OK
                 End
             Loop
@@ -1094,20 +1093,20 @@ Public Class Software
                     If RowExists(FileList2, fname) = False Then Exit Sub
 
 
-                    Dim Datei As String
-                    Dim Parts() As String
-                    Datei = Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar) + 1)
-                    Parts = Datei.Split(".")
-                    Dim Tmp As String = ""
-                    For i As Int32 = 0 To Parts.Length - 2
+                    Dim SourceName As String
+                    Dim NameParts() As String
+                    SourceName = Mid(fname, InStrRev(fname, Path.DirectorySeparatorChar) + 1)
+                    NameParts = SourceName.Split(".")
+                    Dim OriginalName As String = ""
+                    For i As Int32 = 0 To NameParts.Length - 2
                         If i > 0 Then
-                            Tmp &= "." & Parts(i)
+                            OriginalName &= "." & NameParts(i)
                         Else
-                            Tmp = Parts(i)
+                            OriginalName = NameParts(i)
                         End If
                     Next
-                    Fnametxt.Text = Tmp
-                    fextensiontxt.Text = "." & Parts(Parts.Length - 1)
+                    Fnametxt.Text = OriginalName
+                    fextensiontxt.Text = "." & NameParts(NameParts.Length - 1)
 
                     creExample()
                 Else
