@@ -10,10 +10,8 @@ Public Class Software
     Dim ver As String = "1.211"
     Dim log As Integer = 1
     Dim noprof As Integer = 0
-    Dim fileext As String
     Public Shared langdir As String = System.AppDomain.CurrentDomain.BaseDirectory & "lang"
     Dim m_UltraID3 As New HundredMilesSoftware.UltraID3Lib.UltraID3
-    Dim ext As String
 
 #Region "file+directory_browsing , Listbox code.. etc"
 
@@ -51,7 +49,7 @@ Public Class Software
 #Region "File Exists"
 
     Private Sub ReadTrack(ByVal trackFileName As String)
-        ext = trackFileName.Substring(trackFileName.LastIndexOf("."c) + 1).ToLower
+        Dim ext As String = trackFileName.Substring(trackFileName.LastIndexOf("."c) + 1).ToLower
         If ext = "mp3" Then
             ReadMP3(trackFileName)
         Else
@@ -356,7 +354,7 @@ Public Class Software
         Next
     End Sub
     Public Function AddFileToListbox(ByVal fname As String)
-        ext = fname.Substring(fname.LastIndexOf("."c) + 1).ToLower
+        Dim ext As String = fname.Substring(fname.LastIndexOf("."c) + 1).ToLower
         If ext = "mp3" Then
             If RowExists(FileList2, fname) = False Then
                 ReadMP3(fname)
@@ -517,7 +515,7 @@ Public Class Software
                     filename = OriginalName
                     extension = "." & NameParts(NameParts.Length - 1)
                     If FileExists(DirEx) = True Then
-                        fileext = DirEx.Substring(DirEx.LastIndexOf("."c) + 1).ToLower
+                        Dim fileext As String = DirEx.Substring(DirEx.LastIndexOf("."c) + 1).ToLower
 
                         If fileext = "mp3" Then
                             ReadMP3(DirEx)
